@@ -62,7 +62,7 @@ Public Class FormActivation
 
             ' File.Copy does not overwrite, so a file of the same name already in the license
             ' directory throws and ends in the Catch below.
-            System.IO.File.Copy(txtLicenseFile.Text, SmartLicenseManager.LICENSE_DIRECTORY + "\" & _licFile)
+            System.IO.File.Copy(txtLicenseFile.Text, SmartLicenseManager.LICENSE_DIRECTORY + IO.Path.DirectorySeparatorChar & _licFile)
 
             If LicenseAgent.ActivateLicense(_licFile, LicenseManager.SmartLicInfo.ProductName, LicenseManager, LicenseAgent) Then
                 Call ShowLicenseInfo()
@@ -73,7 +73,7 @@ Public Class FormActivation
                    ex.Message, MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "Activation Failed")
             ' A failed activation removes the copy from the license directory so the file is not
             ' left there.
-            System.IO.File.Delete(SmartLicenseManager.LICENSE_DIRECTORY + "\" & _licFile)
+            System.IO.File.Delete(SmartLicenseManager.LICENSE_DIRECTORY + IO.Path.DirectorySeparatorChar & _licFile)
             Exit Sub
 
         End Try

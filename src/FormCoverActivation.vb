@@ -132,7 +132,7 @@ Public Class FormCoverActivation
 
         If Not tmpImage Is Nothing Then
             ' FileMode.Create replaces any existing file of that name.
-            Using fs As New FileStream(SmartLicenseManager.LICENSE_DIRECTORY + "\" + sEncryptedFileName, FileMode.Create, FileAccess.Write)
+            Using fs As New FileStream(SmartLicenseManager.LICENSE_DIRECTORY + Path.DirectorySeparatorChar + sEncryptedFileName, FileMode.Create, FileAccess.Write)
 
                 tmpImage.SaveToStream(fs)
                 fs.Flush()
@@ -161,7 +161,7 @@ Public Class FormCoverActivation
 
                 ' File.Copy without overwrite throws when a file of the same name already exists
                 ' in the license directory.
-                File.Copy(txtLicenseFile.Text, SmartLicenseManager.LICENSE_DIRECTORY + "\" + sFileName)
+                File.Copy(txtLicenseFile.Text, SmartLicenseManager.LICENSE_DIRECTORY + Path.DirectorySeparatorChar + sFileName)
 
                 If (LicenseAgent.ActivateCoverLicense(sFileName, LicenseManager.SmartLicInfo.ProductName, LicenseManager, LicenseAgent) = True) Then
                     Dispose()
@@ -174,7 +174,7 @@ Public Class FormCoverActivation
             MsgBox("Activation Process Failed. Please Verify the License File is Valid" & Environment.NewLine & ex.Message, MsgBoxStyle.Exclamation, "Activation Failed")
 
             ' Remove the File
-            File.Delete(SmartLicenseManager.LICENSE_DIRECTORY + "\" + sFileName)
+            File.Delete(SmartLicenseManager.LICENSE_DIRECTORY + Path.DirectorySeparatorChar + sFileName)
         End Try
     End Sub
 

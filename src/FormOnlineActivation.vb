@@ -169,7 +169,7 @@ Public Class FormOnlineActivation
 
         Dim bin As RemObjects.SDK.Types.Binary = BELDEMEXConnectionLib.SmartConnectionLib.Instance().SmartDynamicSQL.DownloadFile(ActivationFile)
         If bin IsNot Nothing Then
-            Using fs As IO.FileStream = New IO.FileStream(String.Format("{0}\{1}", SmartLicenseManager.LICENSE_DIRECTORY, ActivationFile), IO.FileMode.Create, IO.FileAccess.Write)
+            Using fs As IO.FileStream = New IO.FileStream(IO.Path.Combine(SmartLicenseManager.LICENSE_DIRECTORY, ActivationFile), IO.FileMode.Create, IO.FileAccess.Write)
                 bin.SaveToStream(fs)
                 fs.Flush()
                 fs.Close()

@@ -40,7 +40,7 @@ Public Class FormRequest
 
     ' Built from the serial key and company name, so the same pair overwrites an earlier request
     ' file.
-    Dim filename As String = String.Format("{0}{1}{2}{3}{4}{5}", FileDirectory, "\", Me.txtSerialNo.Text, "-", Me.txtCompanyName.Text, ".xml")
+    Dim filename As String = String.Format("{0}{1}{2}{3}{4}{5}", FileDirectory, IO.Path.DirectorySeparatorChar, Me.txtSerialNo.Text, "-", Me.txtCompanyName.Text, ".xml")
     LicenseDataSet.Tables(0).WriteXml(filename)
   End Sub
 

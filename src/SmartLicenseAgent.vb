@@ -141,14 +141,14 @@ Public Class SmartLicenseAgent
             For LoopDeactivate As Integer = 0 To 1
                 LicManager.FindLicenseByName(LicManager.SmartLicInfo.ProductName, "")
                 If LicManager.SmartLicInfo.CoverProductSerialKey <> "" Then
-                    Dim sFullFilePath As String = SmartLicenseManager.LICENSE_DIRECTORY & "\" & LicManager.SmartLicInfo.CoverProductSerialKey & "_lic.encrypt"
+                    Dim sFullFilePath As String = SmartLicenseManager.LICENSE_DIRECTORY & Path.DirectorySeparatorChar & LicManager.SmartLicInfo.CoverProductSerialKey & "_lic.encrypt"
                     If System.IO.File.Exists(sFullFilePath) Then My.Computer.FileSystem.DeleteFile(sFullFilePath)
                 Else
                     LoopDeactivate = 1
                 End If
             Next
 
-            Dim mFullFilePath As String = SmartLicenseManager.LICENSE_DIRECTORY & "\" & LicManager.SmartLicInfo.ProductSerialKey & "_lic.encrypt"
+            Dim mFullFilePath As String = SmartLicenseManager.LICENSE_DIRECTORY & Path.DirectorySeparatorChar & LicManager.SmartLicInfo.ProductSerialKey & "_lic.encrypt"
             If System.IO.File.Exists(mFullFilePath) Then My.Computer.FileSystem.DeleteFile(mFullFilePath)
         Catch ex As Exception
             MsgBox(ex.Message)
@@ -160,20 +160,20 @@ Public Class SmartLicenseAgent
             LicenseManager.FindLicenseByName(ProductName, "")
             If LicenseManager.SmartLicInfo.FileExpiryDate <= Today Then
                 MsgBox("This License File already expired, Activation Process Abort", vbCritical + vbOKOnly, "Activation Failed")
-                System.IO.File.Delete(SmartLicenseManager.LICENSE_DIRECTORY & "\" & LicenseFileName)
+                System.IO.File.Delete(SmartLicenseManager.LICENSE_DIRECTORY & Path.DirectorySeparatorChar & LicenseFileName)
                 Return False
             Else
                 If LicenseManager.SmartLicInfo.ProductSerialKey <> "" Then
                     If LicenseAgent.IsLicenseKeyValid(LicenseManager.SmartLicInfo.ProductLicenseKey, LicenseManager.SmartLicInfo.ProductSignatureID) = False Then
                         MsgBox("Invalid License File. License Key does not Match with Registration Key" & System.Environment.NewLine & "Process Abort!", vbOKOnly + vbExclamation, "Activation Failed")
-                        System.IO.File.Delete(SmartLicenseManager.LICENSE_DIRECTORY & "\" & LicenseFileName)
+                        System.IO.File.Delete(SmartLicenseManager.LICENSE_DIRECTORY & Path.DirectorySeparatorChar & LicenseFileName)
                         Return False
                     Else
                         MsgBox("Product Activation Completed", vbOKOnly + vbInformation, "Activation Completed")
                         Return True
                     End If
                 Else
-                    System.IO.File.Delete(SmartLicenseManager.LICENSE_DIRECTORY & "\" & LicenseFileName)
+                    System.IO.File.Delete(SmartLicenseManager.LICENSE_DIRECTORY & Path.DirectorySeparatorChar & LicenseFileName)
                     MsgBox("Activation Failed, Please Verify the License File with Vendor.")
                     Return False
                 End If
@@ -280,7 +280,7 @@ ByVal CompanyRemark As String)
                 MsgBox("Cover Activation Completed", vbOKOnly + vbInformation, "Activation Completed")
                 Return True
             End If
-            System.IO.File.Delete(SmartLicenseManager.LICENSE_DIRECTORY & "\" & LicenseFileName)
+            System.IO.File.Delete(SmartLicenseManager.LICENSE_DIRECTORY & Path.DirectorySeparatorChar & LicenseFileName)
             MsgBox("Cover Activation Failed, Please Verify the License File with Vendor.")
             Return False
         Catch ex As Exception
@@ -358,8 +358,8 @@ ByVal CompanyRemark As String)
     Public Function RetrieveLicenseFile(ByVal ProductSerialKey As String, ByVal bIsSkipDate As Boolean) As Boolean
         Try
             If Not bIsSkipDate Then
-                If System.IO.File.Exists(SmartLicenseManager.LICENSE_DIRECTORY & "\" & ProductSerialKey & "_lic.encrypt") Then
-                    If System.IO.File.GetLastWriteTime(SmartLicenseManager.LICENSE_DIRECTORY & "\" & ProductSerialKey & "_lic.encrypt").Date = Today.Date Then
+                If System.IO.File.Exists(SmartLicenseManager.LICENSE_DIRECTORY & Path.DirectorySeparatorChar & ProductSerialKey & "_lic.encrypt") Then
+                    If System.IO.File.GetLastWriteTime(SmartLicenseManager.LICENSE_DIRECTORY & Path.DirectorySeparatorChar & ProductSerialKey & "_lic.encrypt").Date = Today.Date Then
                         Exit Function
                     End If
                 End If
@@ -369,8 +369,8 @@ ByVal CompanyRemark As String)
             End If
 
             If SmartLicenseManager.LICENSE_DOWNLOAD_DIRECTORY = String.Empty Then Return False 'Nothing to update
-            System.IO.File.Copy(SmartLicenseManager.LICENSE_DIRECTORY & "\" & ProductSerialKey & "_lic.encrypt", _
-                                SmartLicenseManager.LICENSE_DOWNLOAD_DIRECTORY & "\" & ProductSerialKey & "_lic.encrypt", _
+            System.IO.File.Copy(SmartLicenseManager.LICENSE_DIRECTORY & Path.DirectorySeparatorChar & ProductSerialKey & "_lic.encrypt", _
+                                SmartLicenseManager.LICENSE_DOWNLOAD_DIRECTORY & Path.DirectorySeparatorChar & ProductSerialKey & "_lic.encrypt", _
                                 True)
 
             Dim LicenseFilename As String = String.Empty
@@ -379,7 +379,7 @@ ByVal CompanyRemark As String)
             Dim bin As RemObjects.SDK.Types.Binary = BELDEMEXConnectionLib.SmartConnectionLib.Instance().SmartDynamicSQL.DownloadFile( _
                         LicenseFilename)
             If bin IsNot Nothing Then
-                Using fs As New FileStream(SmartLicenseManager.LICENSE_DOWNLOAD_DIRECTORY & "\" & LicenseFilename, FileMode.Create, FileAccess.Write)
+                Using fs As New FileStream(SmartLicenseManager.LICENSE_DOWNLOAD_DIRECTORY & Path.DirectorySeparatorChar & LicenseFilename, FileMode.Create, FileAccess.Write)
                     bin.SaveToStream(fs)
                     fs.Flush()
                     fs.Close()
@@ -391,10 +391,10 @@ ByVal CompanyRemark As String)
 
             End Try
 
-            If SmartLicenseManager.VerifyLicenseFile(ProductSerialKey, SmartLicenseManager.LICENSE_DOWNLOAD_DIRECTORY & "\" & ProductSerialKey & "_lic.encrypt") = True Then
+            If SmartLicenseManager.VerifyLicenseFile(ProductSerialKey, SmartLicenseManager.LICENSE_DOWNLOAD_DIRECTORY & Path.DirectorySeparatorChar & ProductSerialKey & "_lic.encrypt") = True Then
 
-                System.IO.File.Copy(SmartLicenseManager.LICENSE_DOWNLOAD_DIRECTORY & "\" & ProductSerialKey & "_lic.encrypt", _
-                                SmartLicenseManager.LICENSE_DIRECTORY & "\" & ProductSerialKey & "_lic.encrypt", _
+                System.IO.File.Copy(SmartLicenseManager.LICENSE_DOWNLOAD_DIRECTORY & Path.DirectorySeparatorChar & ProductSerialKey & "_lic.encrypt", _
+                                SmartLicenseManager.LICENSE_DIRECTORY & Path.DirectorySeparatorChar & ProductSerialKey & "_lic.encrypt", _
                                 True)
             End If
             Return True

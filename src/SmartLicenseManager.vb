@@ -85,8 +85,8 @@ Public Class SmartLicenseManager
         Try
             ' A failure here is ignored. LICENSE_DOWNLOAD_DIRECTORY then keeps its previous value,
             ' which is empty on first use.
-            If Not Directory.Exists(LICENSE_DIRECTORY & "\Download") = True Then Directory.CreateDirectory(LICENSE_DIRECTORY & "\Download")
-            LICENSE_DOWNLOAD_DIRECTORY = LICENSE_DIRECTORY & "\Download"
+            If Not Directory.Exists(LICENSE_DIRECTORY & Path.DirectorySeparatorChar & "Download") = True Then Directory.CreateDirectory(LICENSE_DIRECTORY & Path.DirectorySeparatorChar & "Download")
+            LICENSE_DOWNLOAD_DIRECTORY = LICENSE_DIRECTORY & Path.DirectorySeparatorChar & "Download"
         Catch ex As Exception
 
         End Try
@@ -129,6 +129,7 @@ Public Class SmartLicenseManager
                 DownloadCorruptLicnesefile(strSerialKey, fl.FullName)
             Else
                 If Validate_License(strRealSearchName) Then
+                    bIsFound = True
                     arrLicenseInfo.Add(FSmartLicenseInfo)
                     Exit For
                 End If
@@ -765,6 +766,7 @@ Public Class SmartLicenseManager
         Dim bRet As Boolean = False
         Try
             Dim crypto As New EldeNixFileCrypto
+            crypto.IsReadOnly = IsReadOnly
             Dim tmpBuf As Byte() = crypto.DecryptFile(strFullFileName, strSerialKey)
             ' A null buffer returns False without a message, and the caller treats that like a
             ' corrupt file.
@@ -787,6 +789,7 @@ Public Class SmartLicenseManager
         Dim bRet As Boolean = False
         Try
             Dim crypto As New EldeNixFileCrypto
+            crypto.IsReadOnly = IsReadOnly
             Dim tmpBuf As Byte() = crypto.DecryptFile(strFullFileName, strSerialKey)
             If tmpBuf IsNot Nothing Then
                 Dim xmlStr As String = SmartLib.Decompress(tmpBuf)
@@ -806,6 +809,7 @@ Public Class SmartLicenseManager
         Dim bRet As Boolean = False
         Try
             Dim crypto As New EldeNixFileCrypto
+            crypto.IsReadOnly = True
             Dim tmpBuf As Byte() = crypto.DecryptFile(strFullFileName, strSerialKey)
             If tmpBuf IsNot Nothing Then
                 Dim xmlStr As String = SmartLib.Decompress(tmpBuf)
