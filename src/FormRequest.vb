@@ -11,6 +11,10 @@ Public Class FormRequest
     ' This call is required by the designer.
     InitializeComponent()
     ' Add any initialization after the InitializeComponent() call.
+    ' Mono's BindingSource looks up its DataMember as soon as DataSource is set, before the
+    ' DataSet's deferred table is in it; naming the table again binds to it on every runtime.
+    bsLicenseDataSet.DataMember = String.Empty
+    bsLicenseDataSet.DataMember = LicenseInfo.TableName
     license.CreateKc()
   End Sub
 
