@@ -139,4 +139,105 @@ Public Class DialogTests
         Assert.Equal(kc.RegistrationID, dr("SignatureID"))
     End Sub
 
+    <Fact>
+    Public Sub AgentDeactivateLicense_RemovesTheProductsFile()
+        Dim strFile As String = New LicenseFile("DA-0001").AddModule("ONEFNB", 1).Save(LicenseFile.EmptyFolder)
+        Dim reader As ISmartLicenseReader = New SmartLicenseReader
+
+        Assert.True(reader.FindLicenseByName("ONEFNB"))
+        reader.AgentDeactivateLicense()
+        Assert.False(File.Exists(strFile))
+    End Sub
+
+    <Fact>
+    Public Sub DeactivateButton_RemovesTheFileOnlyAfterTheRightPassword()
+        Dim strFile As String = New LicenseFile("DE-0001").AddModule("SMARTBIZSQL", 1).Save(LicenseFile.EmptyFolder)
+        Dim reader As ISmartLicenseReader = New SmartLicenseReader
+        Dim kept As New List(Of Boolean)
+        Dim strLabel As String = Nothing
+
+        Using ui As New Ui
+            ui.On("FormActivation", Sub(f) Ui.Click(f, "btnDeactivateProduct"))
+            ui.On("FormPassword", Sub(f) Ui.Click(f, "btnCancel"))
+            ui.On("FormActivation", Sub(f)
+                                        kept.Add(File.Exists(strFile))
+                                        Ui.Click(f, "btnDeactivateProduct")
+                                    End Sub)
+            ui.On("FormPassword", Sub(f) Ui.Click(f, "btnOK"))
+            ui.On("FormPassword", Sub(f)
+                                      Ui.Type(f, "txtPassword", "wrong")
+                                      Ui.Click(f, "btnOK")
+                                  End Sub)
+            ui.On("FormPassword", Sub(f)
+                                      kept.Add(File.Exists(strFile))
+                                      Ui.Type(f, "txtPassword", "<DEACTIVATE_PASSWORD>")
+                                      Ui.Click(f, "btnOK")
+                                  End Sub)
+            ui.On("FormActivation", Sub(f)
+                                        strLabel = Ui.Find(Of Label)(f, "lblProductSerialKey").Text
+                                        Ui.Click(f, "buttonClose")
+                                    End Sub)
+            reader.FindLicenseByNameReadOnly("SMARTBIZSQL")
+            reader.AgentRegisterLicense()
+            Assert.Equal({"Password Blank: Password cannot be Blank", "Deactivate Product: Invalid Password"}, ui.Messages)
+        End Using
+        Assert.Equal({True, True}, kept)
+        Assert.False(File.Exists(strFile))
+        Assert.Equal("No Product Activation", strLabel)
+    End Sub
+
+    <Fact>
+    Public Sub OnlineActivation_EndsAtTheServersRefusal()
+        LicenseFile.EmptyFolder()
+        Dim reader As ISmartLicenseReader = New SmartLicenseReader
+
+        Using ui As New Ui
+            ui.On("FormActivation", Sub(f) Ui.Click(f, "btnOnlineActivation"))
+            ui.On("FormOnlineActivation", Sub(f)
+                                              Ui.Type(f, "txtSerialKey", "OA-0001")
+                                              Ui.Type(f, "txtSecurityCode", "1234")
+                                              Ui.Click(f, "btnReactivate")
+                                          End Sub)
+            ui.On("FormOnlineActivation", AddressOf Ui.CloseBox)
+            ui.On("FormActivation", Sub(f) Ui.Click(f, "buttonClose"))
+            reader.FindLicenseByNameReadOnly("SMARTBIZSQL")
+            reader.AgentRegisterLicense()
+            Assert.Equal(2, ui.Messages.Count)
+            Assert.StartsWith("Error: Failed to Login Smart Activation Server.", ui.Messages(0))
+            Assert.EndsWith(": Login to Activation Server Failed", ui.Messages(1))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CoverActivation_OnlineEndsAtTheServersRefusal_OfflineRefusesACoverOfAnInactiveProduct()
+        Dim strFolder As String = LicenseFile.EmptyFolder
+        Call New LicenseFile("CP-0001").AddModule("SMARTBIZSQL", 1).Save(strFolder)
+        Dim cover As New LicenseFile("CV-0001")
+        cover.AddModule("Smart Cover", 1).AddObject("Smart Cover", "COVER-SMARTBIZSQL").Info.Rows(0)("CoverForSerialKey") = "CP-0001"
+        Dim strChosen As String = Chosen(cover)
+        Dim reader As ISmartLicenseReader = New SmartLicenseReader
+
+        Using ui As New Ui
+            ui.On("FormActivation", Sub(f) Ui.Click(f, "btnActivateCover"))
+            ui.On("FormCoverActivation", Sub(f)
+                                             Ui.Type(f, "txtCoverSerialKey", "CV-0001")
+                                             Ui.Type(f, "txtCoverSecurityCode", "1234")
+                                             Ui.Click(f, "btnOnlineActivation")
+                                         End Sub)
+            ui.On("FormCoverActivation", Sub(f)
+                                             Ui.Find(Of TabControl)(f, "TabControl1").SelectedIndex = 1
+                                             Ui.Type(f, "txtLicenseFile", strChosen)
+                                             Ui.Click(f, "btnOfflineActivation")
+                                         End Sub)
+            ui.On("FormCoverActivation", AddressOf Ui.CloseBox)
+            ui.On("FormActivation", Sub(f) Ui.Click(f, "buttonClose"))
+            reader.FindLicenseByNameReadOnly("SMARTBIZSQL")
+            reader.AgentRegisterLicense()
+            Assert.Equal(2, ui.Messages.Count)
+            Assert.EndsWith(": Login to Activation Server Failed", ui.Messages(0))
+            Assert.EndsWith(": Cover Activation Failed, Please Verify the License File with Vendor.", ui.Messages(1))
+        End Using
+        Assert.Equal({"CP-0001_lic.encrypt"}, Directory.GetFiles(strFolder, "*.encrypt").Select(Function(s) Path.GetFileName(s)))
+    End Sub
+
 End Class
