@@ -2,8 +2,9 @@ Imports System.Security.Cryptography
 Imports System.Text
 
 ''' <summary>
-''' Builds a licence file in the format SmartLicenseManager reads. Its signature is made up, so it
-''' belongs to no machine and this machine's key check never accepts it.
+''' Builds a licence file in the format SmartLicenseManager reads. Its signature is made up in
+''' lower-case hex, which no machine's upper-case registration ID contains, so this machine's key
+''' check never accepts it.
 ''' </summary>
 Friend Class LicenseFile
     Public ReadOnly SerialKey As String
@@ -24,7 +25,7 @@ Friend Class LicenseFile
         Dim dr As DataRow = Info.NewRow
         dr("SerialKey") = strSerialKey
         dr("RegKey") = "0A1B-2C3D-4E5F-6071"
-        dr("SignatureID") = "15-" & Guid.NewGuid.ToString("N").ToUpper & Guid.NewGuid.ToString("N").ToUpper
+        dr("SignatureID") = "15-" & Guid.NewGuid.ToString("N") & Guid.NewGuid.ToString("N")
         dr("LicenseKey") = "AAAA BBBB CCCC DDDD EEEE FFFF GGGG"
         dr("CompanyName") = strCompanyName
         dr("CompanyRoc") = "123456-X"
