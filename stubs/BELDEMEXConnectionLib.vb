@@ -46,16 +46,15 @@ Namespace BELDEMEXConnectionLib
         End Sub
     End Class
 
+    ''' <summary>
+    ''' A command for the licence server. It never gets there, so its SQL and parameters are not
+    ''' kept.
+    ''' </summary>
     Public Class SmartCommand
-        Public ReadOnly SQL As String
-        Public ReadOnly Parameters As New Dictionary(Of String, Object)
-
         Public Sub New(ByVal strSQL As String)
-            SQL = strSQL
         End Sub
 
         Public Sub SetParameter(ByVal Name As String, ByVal Value As Object)
-            Parameters(Name) = Value
         End Sub
 
         Public Function ExecuteDataTable(ByVal MsgList As EldeNixErrMsgList) As DataTable
