@@ -82,8 +82,8 @@ Public Class FormActivation
 
     Private Sub buttonClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles buttonClose.Click
 
-        ' Disposing closes the form, which still raises FormClosed and sets the dialog result.
-        Me.Dispose()
+        ' Closing the form raises FormClosed, which sets the dialog result.
+        Me.Close()
     End Sub
 
     Private Sub FormActivation_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
@@ -94,7 +94,7 @@ Public Class FormActivation
     Private Sub btnRequest_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRequest.Click
         Dim frmRequest As New FormRequest
         frmRequest.ShowDialog()
-        Me.Dispose()
+        Me.Close()
     End Sub
 
     Private Sub btnBrowse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBrowse.Click

@@ -54,7 +54,7 @@ Public Class FormCoverActivation
     End Sub
 
     Private Sub buttonClose_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles buttonClose.Click
-        Dispose()
+        Close()
     End Sub
 
 
@@ -145,7 +145,7 @@ Public Class FormCoverActivation
 
         ' The form closes only on successful activation, so the user can retry after a failure.
         If (LicenseAgent.ActivateCoverLicense(sEncryptedFileName, LicenseManager.SmartLicInfo.ProductName, LicenseManager, LicenseAgent) = True) Then
-            Dispose()
+            Close()
         End If
     End Sub
    
@@ -164,7 +164,7 @@ Public Class FormCoverActivation
                 File.Copy(txtLicenseFile.Text, SmartLicenseManager.LICENSE_DIRECTORY + Path.DirectorySeparatorChar + sFileName)
 
                 If (LicenseAgent.ActivateCoverLicense(sFileName, LicenseManager.SmartLicInfo.ProductName, LicenseManager, LicenseAgent) = True) Then
-                    Dispose()
+                    Close()
                 End If
             End If
 

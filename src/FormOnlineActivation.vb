@@ -179,13 +179,13 @@ Public Class FormOnlineActivation
         BELDEMEXConnectionLib.SmartConnectionLib.Instance().SmartDynamicSQL.RemoveFile(ActivationFile)
 
         If LicenseAgent.ActivateLicense(ActivationFile, LicenseManager.SmartLicInfo.ProductName, LicenseManager, LicenseAgent) Then
-            Me.Dispose()
+            Me.Close()
         End If
 
     End Sub
 
     Private Sub btncancel_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btncancel.Click
-        Me.Dispose()
+        Me.Close()
     End Sub
     Private Sub FormOnlineActivation_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
 
@@ -216,7 +216,7 @@ Public Class FormOnlineActivation
             MessageBox.Show("Error Connecting to Smart Activation Server." & vbCrLf & "Please Use Generate License Request File for License Activation.", "SMART Online Product Activation", MessageBoxButtons.OK, MessageBoxIcon.Error)
             MessageBox.Show(ex.Message)
 
-            Me.Dispose()
+            Me.Close()
 
             Exit Sub
         End Try

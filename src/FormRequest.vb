@@ -57,7 +57,7 @@ Public Class FormRequest
     If MsgBox("License Request file generated to C:\SmartActivation folder. Do You Want to Open the File?", MsgBoxStyle.YesNo, "License Request File") = MsgBoxResult.Yes Then
       System.Diagnostics.Process.Start(FileDirectory)
     End If
-    Me.Dispose()
+    Me.Close()
   End Sub
 
   Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -82,7 +82,7 @@ Public Class FormRequest
   End Function
 
   Private Sub btncancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btncancel.Click
-    Me.Dispose()
+    Me.Close()
   End Sub
 
   Private Sub FormRequest_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load

@@ -187,9 +187,10 @@ Public Class DialogTests
     End Sub
 
     <Fact>
-    Public Sub OnlineActivation_EndsAtTheServersRefusal()
+    Public Sub OnlineActivation_EndsAtTheServersRefusal_CancelEnablesTheActivationDialog()
         LicenseFile.EmptyFolder()
         Dim reader As ISmartLicenseReader = New SmartLicenseReader
+        Dim bEnabled As Boolean
 
         Using ui As New Ui
             ui.On("FormActivation", Sub(f) Ui.Click(f, "btnOnlineActivation"))
@@ -198,24 +199,29 @@ Public Class DialogTests
                                               Ui.Type(f, "txtSecurityCode", "1234")
                                               Ui.Click(f, "btnReactivate")
                                           End Sub)
-            ui.On("FormOnlineActivation", AddressOf Ui.CloseBox)
-            ui.On("FormActivation", Sub(f) Ui.Click(f, "buttonClose"))
+            ui.On("FormOnlineActivation", Sub(f) Ui.Click(f, "btncancel"))
+            ui.On("FormActivation", Sub(f)
+                                        bEnabled = f.Enabled
+                                        Ui.Click(f, "buttonClose")
+                                    End Sub)
             reader.FindLicenseByNameReadOnly("SMARTBIZSQL")
             reader.AgentRegisterLicense()
             Assert.Equal(2, ui.Messages.Count)
             Assert.StartsWith("Error: Failed to Login Smart Activation Server.", ui.Messages(0))
             Assert.EndsWith(": Login to Activation Server Failed", ui.Messages(1))
         End Using
+        Assert.True(bEnabled)
     End Sub
 
     <Fact>
-    Public Sub CoverActivation_OnlineEndsAtTheServersRefusal_OfflineRefusesACoverOfAnInactiveProduct()
+    Public Sub CoverActivation_OnlineEndsAtTheServersRefusal_OfflineRefusesACoverOfAnInactiveProduct_CloseEnablesTheActivationDialog()
         Dim strFolder As String = LicenseFile.EmptyFolder
         Call New LicenseFile("CP-0001").AddModule("SMARTBIZSQL", 1).Save(strFolder)
         Dim cover As New LicenseFile("CV-0001")
         cover.AddModule("Smart Cover", 1).AddObject("Smart Cover", "COVER-SMARTBIZSQL").Info.Rows(0)("CoverForSerialKey") = "CP-0001"
         Dim strChosen As String = Chosen(cover)
         Dim reader As ISmartLicenseReader = New SmartLicenseReader
+        Dim bEnabled As Boolean
 
         Using ui As New Ui
             ui.On("FormActivation", Sub(f) Ui.Click(f, "btnActivateCover"))
@@ -229,15 +235,56 @@ Public Class DialogTests
                                              Ui.Type(f, "txtLicenseFile", strChosen)
                                              Ui.Click(f, "btnOfflineActivation")
                                          End Sub)
-            ui.On("FormCoverActivation", AddressOf Ui.CloseBox)
-            ui.On("FormActivation", Sub(f) Ui.Click(f, "buttonClose"))
+            ui.On("FormCoverActivation", Sub(f) Ui.Click(f, "buttonClose"))
+            ui.On("FormActivation", Sub(f)
+                                        bEnabled = f.Enabled
+                                        Ui.Click(f, "buttonClose")
+                                    End Sub)
             reader.FindLicenseByNameReadOnly("SMARTBIZSQL")
             reader.AgentRegisterLicense()
             Assert.Equal(2, ui.Messages.Count)
             Assert.EndsWith(": Login to Activation Server Failed", ui.Messages(0))
             Assert.EndsWith(": Cover Activation Failed, Please Verify the License File with Vendor.", ui.Messages(1))
         End Using
+        Assert.True(bEnabled)
         Assert.Equal({"CP-0001_lic.encrypt"}, Directory.GetFiles(strFolder, "*.encrypt").Select(Function(s) Path.GetFileName(s)))
+    End Sub
+
+    <Fact>
+    Public Sub ActivationDialogsClose_EnablesTheHostsWindowAgain()
+        LicenseFile.EmptyFolder()
+        Dim reader As ISmartLicenseReader = New SmartLicenseReader
+
+        Using host As New Form With {.Name = "Host"}
+            host.Show()
+            Using ui As New Ui
+                ui.On("FormActivation", Sub(f) Ui.Click(f, "buttonClose"))
+                reader.FindLicenseByNameReadOnly("SMARTBIZSQL")
+                reader.AgentRegisterLicense()
+            End Using
+            Assert.True(host.Enabled)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RequestDialogsDeactivateAgent_GivesTheMachineANewRegistration()
+        Dim kc As New KeyCheck(1748181651, 1, 0, 0, "", "")
+        If Not kc.InitLicKey Then kc.RemakeLicense(0)
+        kc.InitLicKey()
+        Dim strBefore As String = kc.RegistrationID
+        LicenseFile.EmptyFolder()
+        Dim reader As ISmartLicenseReader = New SmartLicenseReader
+
+        Using ui As New Ui
+            ui.On("FormActivation", Sub(f) Ui.Click(f, "btnRequest"))
+            ui.On("FormRequest", Sub(f) Ui.Click(f, "btnDeactivate"))
+            ui.On("FormRequest", Sub(f) Ui.Click(f, "btncancel"))
+            reader.FindLicenseByNameReadOnly("SMARTBIZSQL")
+            reader.AgentRegisterLicense()
+        End Using
+        kc.InitLicKey()
+        Assert.NotEqual(strBefore, kc.RegistrationID)
+        Assert.NotEmpty(kc.RegistrationID)
     End Sub
 
 End Class

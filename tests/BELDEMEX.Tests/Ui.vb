@@ -80,14 +80,6 @@ Friend Class Ui
         f.BeginInvoke(New MethodInvoker(AddressOf btn.PerformClick))
     End Sub
 
-    ''' <summary>
-    ''' Closes a dialog as its window's close box does. Under Mono a dialog's own button that
-    ''' disposes it leaves the dialog below it disabled, so the tests close the inner dialogs so.
-    ''' </summary>
-    Public Shared Sub CloseBox(ByVal f As Form)
-        f.BeginInvoke(New MethodInvoker(AddressOf f.Close))
-    End Sub
-
     Public Shared Sub Type(ByVal f As Form, ByVal strName As String, ByVal strText As String)
         Find(Of Control)(f, strName).Text = strText
     End Sub
