@@ -269,7 +269,7 @@ Public Class DialogTests
     <Fact>
     Public Sub RequestDialogsDeactivateAgent_GivesTheMachineANewRegistration()
         Dim kc As New KeyCheck(1748181651, 1, 0, 0, "", "")
-        If Not kc.InitLicKey Then kc.RemakeLicense(0)
+        kc.RemakeLicense(0)
         kc.InitLicKey()
         Dim strBefore As String = kc.RegistrationID
         LicenseFile.EmptyFolder()
