@@ -21,7 +21,7 @@ Public Class GenericXmlSerializer
     End Function
 
     ''' <summary>
-    ''' Returns String.Empty on any failure, so an empty result looks the same as an error.
+    ''' Errors, such as a DataTable with no TableName, reach the caller.
     ''' </summary>
     Public Shared Function SerializeObject(Of T)(ByVal obj As T) As String
         Try
@@ -38,12 +38,12 @@ Public Class GenericXmlSerializer
             memoryStream.Dispose()
             Return xmlString
         Catch
-            Return String.Empty
+            Throw
         End Try
     End Function
 
     ''' <summary>
-    ''' Unlike SerializeObject, this lets errors reach the caller.
+    ''' Like SerializeObject, this lets errors reach the caller.
     ''' </summary>
     Public Shared Function DeserializeObject(Of T)(ByVal xml As String) As T
         Dim xs = New XmlSerializer(GetType(T))

@@ -5,7 +5,7 @@ Imports System.Security.Cryptography
 
 ''' <summary>
 ''' Holds licence data for GenericXmlSerializer, which writes and reads its public properties. Each
-''' DataTable needs a TableName, or serializing fails and SerializeObject returns String.Empty.
+''' DataTable needs a TableName, or SerializeObject throws.
 ''' </summary>
 Public Class SerializeLicenseInfo
     Private FFileExpiryDate As Date
