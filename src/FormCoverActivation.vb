@@ -127,14 +127,14 @@ Public Class FormCoverActivation
         BELDEMEXConnectionLib.SmartConnectionLib.Instance.SmartDynamicSQL.LicenseFileEncrypt(txtCoverSerialKey.Text, sEncryptedFileName)
 
         ' Retrieve the Byte array
-        Dim tmpImage As RemObjects.SDK.Types.Binary
-        tmpImage = BELDEMEXConnectionLib.SmartConnectionLib.Instance().SmartDynamicSQL.DownloadFile(sEncryptedFileName)
+        Dim bin As RemObjects.SDK.Types.Binary
+        bin = BELDEMEXConnectionLib.SmartConnectionLib.Instance().SmartDynamicSQL.DownloadFile(sEncryptedFileName)
 
-        If Not tmpImage Is Nothing Then
+        If Not bin Is Nothing Then
             ' FileMode.Create replaces any existing file of that name.
             Using fs As New FileStream(SmartLicenseManager.LICENSE_DIRECTORY + Path.DirectorySeparatorChar + sEncryptedFileName, FileMode.Create, FileAccess.Write)
 
-                tmpImage.SaveToStream(fs)
+                bin.SaveToStream(fs)
                 fs.Flush()
                 fs.Close()
             End Using
