@@ -67,8 +67,7 @@ Public Class FormCoverActivation
         ' This runs even when the dialog is cancelled, using whatever path is already in the box.
         ' Opening and closing the file at once only checks that it can be opened.
         If (txtLicenseFile.Text <> "") Then
-            Dim sr As StreamReader = File.OpenText(txtLicenseFile.Text)
-            sr.Close()
+            File.OpenText(txtLicenseFile.Text).Close()
         End If
     End Sub
 
