@@ -31,7 +31,6 @@ Public Class GenericXmlSerializer
 
             xs.Serialize(xmlTextWriter, obj)
 
-            memoryStream = DirectCast(xmlTextWriter.BaseStream, MemoryStream)
             ' The writer emits a UTF-8 preamble, and GetString keeps it as a leading U+FEFF
             ' character.
             Dim xmlString As String = UTF8ByteArrayToString(memoryStream.ToArray())
